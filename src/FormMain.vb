@@ -509,6 +509,7 @@ Partial Class FormMain
     Private Sub AppStart()
 
         Try
+            DataActions.CheckCopy()
             ReadyMainForm()
         Catch ex As Exception
         End Try
