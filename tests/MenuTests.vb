@@ -10,7 +10,6 @@ Public Class MenuTests
                 Dialogs(Sub() mForm.ToolStripMenuItemAbout.PerformClick(), pOther:=
                         Sub(f As Form)
                             shown = f.Controls.OfType(Of Label)().Select(Function(l) l.Text).ToArray()
-                            f.Close()
                         End Sub)
                 Assert.Equal({DataActions.__ProductName, "Version " & DataActions.__Version, DataActions.__Copyright}, shown)
             End Sub)
@@ -34,7 +33,6 @@ Public Class MenuTests
                             dialog.ButtonActivate.PerformClick()
                             shown.Add(dialog.Visible)
                         Next
-                        dialog.Close()
                     End Sub)
                 Assert.Equal({"FormLicenseActivation", "The license key is not valid.", "The license key is not valid."}, seen)
                 Assert.Equal({DataActions.TD & " of " & DataActions.TD & " trial days left.", "True", "True"}, shown)

@@ -98,25 +98,34 @@ Friend Module Ui
     End Function
 
     ' Runs the body and answers each message box that opens meanwhile with pAnswer, handing each
-    ' other new form to pOther (default: closed). Returns the texts of the message boxes and the
+    ' other new form to pOther and then closing it. Returns the texts of the message boxes and the
     ' names of the other forms, in order.
     Friend Function Dialogs(body As Action, Optional pAnswer As DialogResult = DialogResult.OK,
                             Optional pOther As Action(Of Form) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim finished As New HashSet(Of Form)
         Dim mTimer As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler mTimer.Tick,
             Sub()
                 For Each mForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                    If mForm.Visible AndAlso handled.Add(mForm) Then
-                        Dim mText As FieldInfo = mForm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                        If mText IsNot Nothing Then
-                            seen.Add(mText.GetValue(mForm))
-                            mForm.DialogResult = pAnswer
-                        Else
-                            seen.Add(mForm.Name)
-                            mForm.BeginInvoke(If(pOther, Sub(f As Form) f.Close()), mForm)
-                        End If
+                    If Not mForm.Visible Then Continue For
+                    Dim mText As FieldInfo = mForm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                    Dim isNew As Boolean = handled.Add(mForm)
+                    If mText IsNot Nothing Then
+                        ' Answered from its own message loop, and again at each tick until it closes.
+                        If isNew Then seen.Add(mText.GetValue(mForm))
+                        mForm.BeginInvoke(Sub(f As Form) f.DialogResult = pAnswer, mForm)
+                    ElseIf isNew Then
+                        seen.Add(mForm.Name)
+                        mForm.BeginInvoke(Sub(f As Form)
+                                              If pOther IsNot Nothing Then pOther(f)
+                                              finished.Add(f)
+                                              f.Close()
+                                          End Sub, mForm)
+                    ElseIf finished.Contains(mForm) Then
+                        ' A close that came before the form's own message loop is given again.
+                        mForm.BeginInvoke(Sub(f As Form) f.Close(), mForm)
                     End If
                 Next
             End Sub
