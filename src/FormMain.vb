@@ -1055,8 +1055,11 @@ Partial Class FormMain
                             End If
                         Next
                         mListOfFilesWriter.Close()
+                        ' cmd reads a batch file in the console's OEM code page, so the batch is written in
+                        ' it, and an output path with letters such as "ë" reaches magick unchanged.
                         Dim mBatchFileWriter As New StreamWriter(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\" _
-                                                                 & DataActions.__AppDataFolder & "\" & DataActions.__AppDataProductName & "\" & mBatchFileName)
+                                                                 & DataActions.__AppDataFolder & "\" & DataActions.__AppDataProductName & "\" & mBatchFileName,
+                                                                 False, System.Text.Encoding.GetEncoding(System.Globalization.CultureInfo.CurrentCulture.TextInfo.OEMCodePage))
                         ' The @ prefix makes magick read its input list from the named file. The
                         ' name is relative, so it resolves only because WorkingDirectory is set to
                         ' the app data folder.

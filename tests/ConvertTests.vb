@@ -47,6 +47,26 @@ Public Class ConvertTests
             End Sub)
     End Sub
 
+    ' Windows' cmd reads a batch file in the console's code page. Mono cannot start the batch, so it
+    ' stays behind to be read.
+    <Fact>
+    Public Sub CombinedModeWritesItsBatchInTheConsoleCodePage()
+        OnUiThread(
+            Sub()
+                Dim files As String = FreshInstall()
+                Dim output As String = Path.Combine(files, "Zoë")
+                Settings.S_OutputFolder = output
+                Settings.S_OutputMode = 2
+                Settings.S_OutputPDFName = "album"
+                Dim mForm As FormMain = StartMain()
+                AddToList(mForm, NewPng(files, "one.png"))
+                Convert(mForm)
+                Dim mBatch As String = Directory.GetFiles(AppDataFile(""), "*.bat").Single()
+                Dim mConsole As Text.Encoding = Text.Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.OEMCodePage)
+                Assert.Contains("""" & output & "\album.pdf""", File.ReadAllText(mBatch, mConsole))
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub ConvertRefusesAnEmptyListAMissingPdfNameAndAFolderItCannotCreate()
         OnUiThread(
