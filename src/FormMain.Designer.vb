@@ -497,7 +497,7 @@ Partial Class FormMain
         'OpenFileDialogForFileList
         '
         Me.OpenFileDialogForFileList.Filter = "PNG Files (*.PNG)|*.PNG"
-        Me.OpenFileDialogForFileList.InitialDirectory = "Environment.SpecialFolder.Desktop"
+        Me.OpenFileDialogForFileList.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         Me.OpenFileDialogForFileList.Multiselect = True
         Me.OpenFileDialogForFileList.RestoreDirectory = True
         Me.OpenFileDialogForFileList.Title = "Select Files"

@@ -436,7 +436,7 @@ Partial Class FormMain
                 End If
             Next
         Catch ex As Exception
-            LockScreen(False, String.Empty)
+            Me.Invoke(Sub() LockScreen(False, String.Empty))
         End Try
 
     End Sub
@@ -827,6 +827,7 @@ Partial Class FormMain
                 ToolStripProgressBarProcessing.Visible = True
                 ToolStripProgressBarProcessing.Style = ProgressBarStyle.Marquee
                 ListViewMain.AllowDrop = False
+                LabelDropFiles.AllowDrop = False
                 ToolStripButtonAddFiles.Enabled = False
                 ToolStripButtonAddFolders.Enabled = False
                 ToolStripButtonConvert.Enabled = False
@@ -843,6 +844,7 @@ Partial Class FormMain
                 ToolStripButtonAddFiles.Enabled = True
                 ToolStripButtonAddFolders.Enabled = True
                 ListViewMain.AllowDrop = True
+                LabelDropFiles.AllowDrop = True
                 ToolStripButtonConvert.Enabled = True
                 ToolStripButtonMoveUp.Enabled = True
                 ToolStripButtonMoveDown.Enabled = True
@@ -1021,7 +1023,9 @@ Partial Class FormMain
                                     ' Waiting for each magick process runs conversions one at a
                                     ' time, so the progress count matches the file actually being
                                     ' converted.
-                                    Process.Start(mAppStartInfo).WaitForExit()
+                                    Using mProcess As Process = Process.Start(mAppStartInfo)
+                                        mProcess.WaitForExit()
+                                    End Using
                                 End If
                             End If
                         Next
