@@ -139,15 +139,11 @@ Friend Module Ui
         Return seen
     End Function
 
-    ' Drops files and folders on a control, as a file manager does.
-    Friend Sub Drop(target As Control, ParamArray paths() As String)
-        CType(target, IDropTarget).OnDragDrop(New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0,
-                                                                DragDropEffects.Copy, DragDropEffects.Copy))
-    End Sub
-
-    ' Adds files to the list by a drop and waits until the worker has listed them.
+    ' Drops files and folders on the list, as a file manager does, and waits until the worker has
+    ' listed them.
     Friend Sub AddToList(pForm As FormMain, ParamArray paths() As String)
-        Drop(pForm.ListViewMain, paths)
+        CType(pForm.ListViewMain, IDropTarget).OnDragDrop(New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0,
+                                                                            DragDropEffects.Copy, DragDropEffects.Copy))
         Assert.True(WaitFor(Function() pForm.ToolStripButtonAddFiles.Enabled))
     End Sub
 
