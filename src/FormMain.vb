@@ -300,7 +300,7 @@ Partial Class FormMain
 
     End Sub
 
-    Private Sub TextBoxOutputDirectory_TextChanged(sender As Object, e As EventArgs) Handles TextBoxOutputFolder.TextChanged
+    Private Sub TextBoxOutputFolder_TextChanged(sender As Object, e As EventArgs) Handles TextBoxOutputFolder.TextChanged
 
         Try
             __IsOptionsChanged = True
