@@ -331,10 +331,10 @@ Partial Class FormMain
     Private Sub ButtonBrowse_Click(sender As Object, e As EventArgs) Handles ButtonBrowse.Click
 
         Try
-            Dim mStr As String = BrowseFolder(TextBoxOutputFolder.Text)
+            Dim mSelectedFolder As String = BrowseFolder(TextBoxOutputFolder.Text)
             ' BrowseFolder returns Nothing on cancel, which keeps the current folder.
-            If mStr Is Nothing = False Then
-                TextBoxOutputFolder.Text = mStr
+            If mSelectedFolder Is Nothing = False Then
+                TextBoxOutputFolder.Text = mSelectedFolder
             End If
         Catch ex As Exception
         End Try
