@@ -448,8 +448,7 @@ Partial Class FormMain
             ' One icon per extension is cached in the image list. It comes from the first file
             ' added with that extension.
             If ImageListForFileList.Images.ContainsKey(mFile.Extension) = False Then
-                Dim mFileIcon As Icon = SystemIcons.WinLogo
-                mFileIcon = System.Drawing.Icon.ExtractAssociatedIcon(mFile.FullName)
+                Dim mFileIcon As Icon = System.Drawing.Icon.ExtractAssociatedIcon(mFile.FullName)
                 ImageListForFileList.Images.Add(mFile.Extension, mFileIcon)
             End If
             Dim mItem As New ListViewItem(mFile.Name) With {.ImageKey = mFile.Extension}
